@@ -167,10 +167,10 @@ Public Class frmDuyetTraTonVeKho
 
         ' Restores the last warehouse saved for this form; with nothing saved it falls back to the
         ' first row of the list, or to an empty value when the list is empty.
-        txtkhonhap.LrGiaTri(False) = mIni_.ReadString(Me.Name & txtkhonhap.Name, If(txtkhonhap.LrDuLieu.Rows.Count > 0, txtkhonhap.LrDuLieu.Rows(0)("makk"), ""), Name, Nothing)
+        txtkhonhap.LrGiaTri(False) = mIni_.ReadString(Me.Name & txtkhonhap.Name, If(txtkhonhap.LrDuLieu.DefaultView.Count > 0, txtkhonhap.LrDuLieu.DefaultView(0)("makk"), ""), Name, Nothing)
 
         txtLoaiPhieu.LrDieuKienLoc = "loai = " & iloai_
-        txtLoaiPhieu.LrGiaTri(False) = mIni_.ReadString(Me.Name & txtLoaiPhieu.Name, If(txtLoaiPhieu.LrDuLieu.Rows.Count > 0, txtLoaiPhieu.LrDuLieu.Rows(0)("maloai"), ""), Name, Nothing)
+        txtLoaiPhieu.LrGiaTri(False) = mIni_.ReadString(Me.Name & txtLoaiPhieu.Name, If(txtLoaiPhieu.LrDuLieu.DefaultView.Count > 0, txtLoaiPhieu.LrDuLieu.DefaultView(0)("maloai"), ""), Name, Nothing)
 
     End Sub
 
