@@ -1,5 +1,5 @@
 -- A few rows for the example and the tests.
-insert into dmkk values (1, 'Kho chính', 1, 0), (2, 'Kho lẻ', 1, 0), (3, 'Kho cũ', 1, 1), (4, 'Kho khóa sổ', 1, 0),
+insert into dmkk values (1, 'Kho chính', 1, 0), (2, 'Kho lẻ', 1, 0), (3, 'Kho cũ', 1, 1), (4, 'Kho khóa sổ', 1, 0), (5, 'Kho phụ', 1, 0),
   (10, 'Khoa Nội', 0, 0), (11, 'Khoa Ngoại', 0, 0), (12, 'Khoa Nhi', 0, 1);
 insert into dmloaiphieu values (1, 'Trả tồn thuốc', 2, 'TT'), (2, 'Trả tồn vật tư', 1, 'TV'), (3, 'Trả tồn khác', 1, '');
 insert into dmduocnguoigiao values (10, 'Nguyễn Văn An'), (10, 'Trần Thị Bình'), (11, 'Lê Văn Cường');

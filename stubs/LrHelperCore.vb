@@ -115,6 +115,10 @@ Namespace LrHelperCore
         ''' <summary>Enter moves to the next field in tab order, Shift+Enter to the previous one.</summary>
         Public Function DiChuyenConTro(ByVal keyData As Keys, ByVal ctl As Control, ByVal ParamArray khac() As Object) As Boolean
             If (keyData And Keys.KeyCode) <> Keys.Return OrElse (keyData And Keys.Modifiers And Not Keys.Shift) <> 0 OrElse ctl Is Nothing Then Return False
+            ' Inside a control made of fields (the date-time box), start from the field that has the focus.
+            Do While TypeOf ctl Is ContainerControl AndAlso CType(ctl, ContainerControl).ActiveControl IsNot Nothing
+                ctl = CType(ctl, ContainerControl).ActiveControl
+            Loop
             ctl.FindForm().SelectNextControl(ctl, keyData = Keys.Return, True, True, True)
             Return True
         End Function

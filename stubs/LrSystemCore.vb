@@ -99,8 +99,8 @@ Namespace LrSystemCore
     Public Class uc_NgayGio
         Inherits UserControl
 
-        Private ReadOnly txtNgay_ As New TextBox With {.Dock = DockStyle.Left, .Width = 90, .BorderStyle = BorderStyle.None}
-        Private ReadOnly txtGio_ As New TextBox With {.Dock = DockStyle.Fill, .BorderStyle = BorderStyle.None}
+        Private ReadOnly txtNgay_ As New TextBox With {.Dock = DockStyle.Left, .Width = 90, .BorderStyle = BorderStyle.None, .TabIndex = 0}
+        Private ReadOnly txtGio_ As New TextBox With {.Dock = DockStyle.Fill, .BorderStyle = BorderStyle.None, .TabIndex = 1}
 
         Public Sub New()
             Controls.AddRange({txtGio_, txtNgay_})
