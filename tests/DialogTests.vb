@@ -64,6 +64,7 @@ Public Class DialogTests
                                                End Sub))
         Assert.Equal({3, 5, 10, 11}, {f.maloai, f.makk, f.madvg, f.mabpn})
         Assert.Equal("", f.soPhieu)
+        Assert.Empty(ThongBaoDaHien)
         Assert.Equal({1, 1, 1}, {Dem("dmduocnguoigiao", 10, ten), Dem("dmduocdiadiem", 10, ten), Dem("dmduocnguoinhan", 11, ten)})
         Dim g As New frmDuyetTraTonVeKho With {.loailydothongke = 1}
         Chay(g, Sub() Assert.Equal({5, 3}, {O(g, "txtkhonhap").Tag, O(g, "txtLoaiPhieu").Tag}))
