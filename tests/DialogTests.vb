@@ -1,4 +1,4 @@
-' One test a job of shared/JOBS.md, then the rules and error paths that approval rests on.
+' One test for each thing the dialog does, then the rules and error paths that approval rests on.
 Public Class DialogTests
 
     <Fact>
