@@ -193,12 +193,12 @@ Public Class frmDuyetTraTonVeKho
             Exit Sub
         End If
 
-        If String.IsNullOrEmpty(txtLoaiPhieu.Text.ToString()) Then
+        If String.IsNullOrEmpty(txtLoaiPhieu.Text) Then
             MessageBox.Show("Bạn chưa lựa chọn Loại phiếu. Vui lòng lựa chọn.", "Thông báo", MessageBoxButtons.OK, MessageBoxIcon.Error)
             txtLoaiPhieu.Focus()
             Exit Sub
         End If
-        If String.IsNullOrEmpty(txtkhonhap.Text.ToString()) Then
+        If String.IsNullOrEmpty(txtkhonhap.Text) Then
             MessageBox.Show("Bạn chưa lựa chọn kho nhập. Vui lòng lựa chọn.", "Thông báo", MessageBoxButtons.OK, MessageBoxIcon.Error)
             txtkhonhap.Focus()
             Exit Sub
