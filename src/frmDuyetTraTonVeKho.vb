@@ -122,14 +122,10 @@ Public Class frmDuyetTraTonVeKho
     Protected Overrides Function ProcessCmdKey(ByRef msg As System.Windows.Forms.Message, ByVal keyData As System.Windows.Forms.Keys) As Boolean
         Select Case keyData
             Case Keys.Tab
-                keyData = Keys.Return
-
-                Return ProcessCmdKey(msg, keyData)
+                Return ProcessCmdKey(msg, Keys.Return)
 
             Case Keys.Shift Or Keys.Tab
-
-                keyData = Keys.Shift Or Keys.Return
-                Return ProcessCmdKey(msg, keyData)
+                Return ProcessCmdKey(msg, Keys.Shift Or Keys.Return)
             Case Keys.F11
                 Dim cudichthuat As New frmDichThuat(Me, "")
                 If cudichthuat.ShowDialog(Me) = System.Windows.Forms.DialogResult.OK Then
